@@ -1,0 +1,57 @@
+Public Class MainForm
+
+#Region "DLL Prototypes"
+    'Visual Basic  
+    Public Declare Sub SetHardware Lib "MachineID.dll" (ByVal HDD As Boolean, ByVal CPU As Boolean, ByVal BIOS As Boolean)
+
+    Public Declare Function GetMachineID Lib "MachineID.dll" () As String
+
+    Public Declare Sub UserExtraInfo Lib "MachineID.dll" (ByVal Value As String)
+
+    Public Declare Sub SetSeparator Lib "MachineID.dll" (ByVal Value As String)
+
+    Public Declare Function IsVirtualMachine Lib "MachineID.dll" () As Boolean
+#End Region
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' And does not short-circuit, so IsVirtualMachine runs on every click even when detection
+        ' is off.
+        If IsVirtualMachine() And cbVM.Checked = True Then
+            tbMID.Text = "Virtual Machine detected!"
+            Exit Sub
+        End If
+
+        ' The options go to the library before GetMachineID is called, on every click.
+        SetHardware(cbUseHDD.Checked, cbUseCPU.Checked, cbUseBIOS.Checked)
+        If cbExtraInfo.Checked = True Then UserExtraInfo(tbExtraInfo.Text)
+        ' tbSep allows at most one character, but the user can leave it empty.
+        If cbSep.Checked = True Then SetSeparator(tbSep.Text)
+        tbMID.Text = GetMachineID()
+    End Sub
+
+    Private Sub cbExtraInfo_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbExtraInfo.CheckedChanged
+        If cbExtraInfo.Checked = True Then
+            tbExtraInfo.Enabled = True
+            tbExtraInfo.Focus()
+        Else
+            ' Unchecking clears the text, so rechecking starts from an empty box.
+            tbExtraInfo.Text = ""
+            tbExtraInfo.Enabled = False
+        End If
+    End Sub
+
+    Private Sub cbSep_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSep.CheckedChanged
+        If cbSep.Checked = True Then
+            tbSep.Enabled = True
+            tbSep.Focus()
+        Else
+            tbSep.Text = ""
+            tbSep.Enabled = False
+        End If
+    End Sub
+
+End Class
