@@ -18,18 +18,16 @@ Public Class MainForm
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' And does not short-circuit, so IsVirtualMachine runs on every click even when detection
-        ' is off.
-        If IsVirtualMachine() And cbVM.Checked = True Then
+        If cbVM.Checked = True AndAlso IsVirtualMachine() Then
             tbMID.Text = "Virtual Machine detected!"
             Exit Sub
         End If
 
         ' The options go to the library before GetMachineID is called, on every click.
         SetHardware(cbUseHDD.Checked, cbUseCPU.Checked, cbUseBIOS.Checked)
-        If cbExtraInfo.Checked = True Then UserExtraInfo(tbExtraInfo.Text)
+        UserExtraInfo(If(cbExtraInfo.Checked, tbExtraInfo.Text, ""))
         ' tbSep allows at most one character, but the user can leave it empty.
-        If cbSep.Checked = True Then SetSeparator(tbSep.Text)
+        SetSeparator(If(cbSep.Checked, tbSep.Text, "-"))
         tbMID.Text = GetMachineID()
     End Sub
 
