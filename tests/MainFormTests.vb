@@ -24,9 +24,10 @@ Public Class MainFormTests
             {"proc/cpuinfo", "processor" & vbTab & ": 0" & vbLf & "vendor_id" & vbTab & ": TestVendor" & vbLf &
                 "model name" & vbTab & ": Test CPU" & vbLf & "flags" & vbTab & ": " & flags & vbLf & vbLf},
             {"sys/class/dmi/id/bios_vendor", "Test BIOS"}}
-        For Each file In files
-            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(root, file.Key)))
-            System.IO.File.WriteAllText(Path.Combine(root, file.Key), file.Value)
+        For Each entry In files
+            Dim target = Path.Combine(root, entry.Key)
+            Directory.CreateDirectory(Path.GetDirectoryName(target))
+            File.WriteAllText(target, entry.Value)
         Next
     End Sub
 
