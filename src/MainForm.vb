@@ -13,7 +13,7 @@ Public Class MainForm
     Public Declare Function IsVirtualMachine Lib "MachineID.dll" () As Boolean
 #End Region
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
@@ -31,7 +31,7 @@ Public Class MainForm
         tbMID.Text = GetMachineID()
     End Sub
 
-    Private Sub cbExtraInfo_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbExtraInfo.CheckedChanged
+    Private Sub cbExtraInfo_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbExtraInfo.CheckedChanged
         If cbExtraInfo.Checked = True Then
             tbExtraInfo.Enabled = True
             tbExtraInfo.Focus()
@@ -42,7 +42,7 @@ Public Class MainForm
         End If
     End Sub
 
-    Private Sub cbSep_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSep.CheckedChanged
+    Private Sub cbSep_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSep.CheckedChanged
         If cbSep.Checked = True Then
             tbSep.Enabled = True
             tbSep.Focus()
